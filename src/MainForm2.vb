@@ -571,8 +571,8 @@ Public Class MainForm2
                 iCount += 1
             Next
 
-            ProgressBar.Minimum = 0
-            ProgressBar.Maximum = iCount
+            ProgressBarAP.Minimum = 0
+            ProgressBarAP.Maximum = iCount
 
             'Write to Log Header - using try/finally to catch all
             sw.WriteLine(String.Format("AldeRia Mailer"))
@@ -685,14 +685,14 @@ Public Class MainForm2
 
                         End If
 
-                        iCurrentFile = iCurrentFile + 1
-
                         sw.WriteLine(String.Format(""))
                         sw.WriteLine(String.Format("", ""))
 
                     End If
 
                 Next
+
+                iCurrentFile = iCurrentFile + 1
 
             Next
 
@@ -806,7 +806,7 @@ Public Class MainForm2
 
             oEmailMessage.Subject = TextSubject.Text
             ' The message has no body. Its content is only the attachments.
-            oEmailMessage.Body = Nothing
+            oEmailMessage.Body = ""
             oEmailMessage.Attachments.Add(oEmailAttachment)
 
 
@@ -859,7 +859,7 @@ Public Class MainForm2
         Try
             ' Set the email message properties
             oEmailMessage.Subject = TextSubjectAP.Text
-            oEmailMessage.Body = Nothing
+            oEmailMessage.Body = ""
             oEmailMessage.Attachments.Add(oEmailAttachment)
 
 
