@@ -83,7 +83,7 @@ Partial Class AttachmentListing
         '
         Me.ButtonAdd.Location = New System.Drawing.Point(12, 302)
         Me.ButtonAdd.Name = "ButtonAdd"
-        Me.ButtonAdd.Size = New System.Drawing.Size(75, 23)
+        Me.ButtonAdd.Size = New System.Drawing.Size(75, 28)
         Me.ButtonAdd.TabIndex = 1
         Me.ButtonAdd.Text = "Add"
         Me.ButtonAdd.UseVisualStyleBackColor = true
@@ -92,7 +92,7 @@ Partial Class AttachmentListing
         '
         Me.ButtonDelete.Location = New System.Drawing.Point(109, 302)
         Me.ButtonDelete.Name = "ButtonDelete"
-        Me.ButtonDelete.Size = New System.Drawing.Size(75, 23)
+        Me.ButtonDelete.Size = New System.Drawing.Size(75, 28)
         Me.ButtonDelete.TabIndex = 2
         Me.ButtonDelete.Text = "Delete"
         Me.ButtonDelete.UseVisualStyleBackColor = true
@@ -101,7 +101,7 @@ Partial Class AttachmentListing
         '
         Me.ButtonCancel.Location = New System.Drawing.Point(482, 302)
         Me.ButtonCancel.Name = "ButtonCancel"
-        Me.ButtonCancel.Size = New System.Drawing.Size(75, 23)
+        Me.ButtonCancel.Size = New System.Drawing.Size(75, 28)
         Me.ButtonCancel.TabIndex = 3
         Me.ButtonCancel.Text = "Cancel"
         Me.ButtonCancel.UseVisualStyleBackColor = true
@@ -110,7 +110,7 @@ Partial Class AttachmentListing
         '
         Me.ButtonSave.Location = New System.Drawing.Point(401, 302)
         Me.ButtonSave.Name = "ButtonSave"
-        Me.ButtonSave.Size = New System.Drawing.Size(75, 23)
+        Me.ButtonSave.Size = New System.Drawing.Size(75, 28)
         Me.ButtonSave.TabIndex = 4
         Me.ButtonSave.Text = "Save"
         Me.ButtonSave.UseVisualStyleBackColor = true

@@ -34,11 +34,12 @@ Public Class AttachmentListing
             For Each dgRow As DataGridViewRow In DataGridAttachments.SelectedRows
                 Dim row As DataRow = Files.Tables("Attachments").Rows.Find(New Object() {dgRow.Cells("filename").Value})
                 If Not IsNothing(row) Then
-                    ' Rows committed by AcceptChanges stay in the returned table, marked Deleted,
-                    ' so readers must skip them. Rows copied at Load are removed at once.
+                    ' Rows committed by AcceptChanges stay in the table, marked Deleted, until the
+                    ' changes are accepted below. Rows copied at Load are removed at once.
                     row.Delete()
                 End If
             Next
+            Files.Tables("Attachments").AcceptChanges()
 
         Catch ex As Exception
             MsgBox(ex.ToString)

@@ -98,6 +98,63 @@ Public Class RunTests
         Assert.Equal({"100_third.txt", "V1_stub.txt"}, Files())
     End Sub
 
+    ''' <summary>Answers the file dialog as a person does: types the names and presses Open.</summary>
+    Private Shared Function Choose(ParamArray names As String()) As Action(Of Form)
+        Return Sub(dialog)
+                   dialog.Controls.OfType(Of ComboBox).Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = String.Join(" ", names.Select(Function(n) """" & n & """"))
+                   Dialogs.Press(dialog, "Open")
+               End Sub
+    End Function
+
+    Private Shared Function Listed(list As Global.Mailer.AttachmentListing) As String()
+        Return list.DataGridAttachments.Rows.Cast(Of DataGridViewRow).Select(Function(r) Path.GetFileName(CStr(r.Cells("Filename").Value))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub AttachedFilesGoWithEveryMailAndADeletedOneIsNeitherListedNorSent()
+        Dim extras = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Dim kept = Path.Combine(extras, "kept.txt"), deleted = Path.Combine(extras, "deleted.txt")
+        File.WriteAllText(kept, "kept")
+        File.WriteAllText(deleted, "deleted")
+        Dim refused As List(Of String) = Nothing, added As String() = Nothing
+        Using New Dialogs(Sub(dialog)
+                              Dim list = CType(dialog, Global.Mailer.AttachmentListing)
+                              Using New Dialogs(Choose(kept, deleted))
+                                  list.ButtonAdd.PerformClick()
+                              End Using
+                              Using again As New Dialogs(Choose(kept))
+                                  list.ButtonAdd.PerformClick()
+                                  refused = again.Messages
+                              End Using
+                              added = Listed(list)
+                              list.DataGridAttachments.ClearSelection()
+                              list.DataGridAttachments.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("Filename").Value) = deleted).Selected = True
+                              list.ButtonDelete.PerformClick()
+                              list.ButtonSave.PerformClick()
+                          End Sub)
+            Form.ButtonAttach.PerformClick()
+        End Using
+        Assert.Equal({"File already in list"}, refused)
+        Assert.Equal({"deleted.txt", "kept.txt"}, added.OrderBy(Function(n) n, StringComparer.Ordinal))
+
+        Go(Form.TabPage1, "100_stub.txt")
+        Assert.Equal({"ann@test.example: kept.txt 100_stub.txt | office@test.example | Your statement"}, Mails())
+
+        Dim reopened As String() = Nothing
+        Using New Dialogs(Sub(dialog)
+                              Dim list = CType(dialog, Global.Mailer.AttachmentListing)
+                              reopened = Listed(list)
+                              list.DataGridAttachments.Rows(0).Selected = True
+                              list.ButtonDelete.PerformClick()
+                              list.ButtonCancel.PerformClick()
+                          End Sub)
+            Form.ButtonAttach.PerformClick()
+        End Using
+        Assert.Equal({"kept.txt"}, reopened)
+        Go(Form.TabPage1, "200_stub.txt")
+        Assert.Contains("bob@test.example: kept.txt 200_stub.txt | office@test.example | Your statement", Mails())
+    End Sub
+
     <Fact>
     Public Sub ApMailsEachAddressOfTheVendorAndCountsEachFileOnce()
         Go(Form.TabPage2, "XX_invoice.txt", "V1_invoice.txt", "V2_invoice.txt")
