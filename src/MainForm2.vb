@@ -73,14 +73,24 @@ Public Class MainForm2
             ' Both tabs' settings are saved before the run starts, so the values entered persist
             ' even if processing fails.
             SaveSettings()
+            ' Both Go buttons stay off while a run goes: a click taken by its DoEvents would start a
+            ' second run inside it, which replaces and closes the log writer the first run uses.
+            ButtonGoPR.Enabled = False
+            ButtonGOAP.Enabled = False
             ProcessPayrollFiles()
+            ButtonGoPR.Enabled = True
+            ButtonGOAP.Enabled = True
         End If
     End Sub
 
     Private Sub ButtonGOAP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGOAP.Click
         If ParmTest("AP") Then
             SaveSettings()
+            ButtonGoPR.Enabled = False
+            ButtonGOAP.Enabled = False
             ProcessAPFiles()
+            ButtonGoPR.Enabled = True
+            ButtonGOAP.Enabled = True
         End If
     End Sub
 
@@ -494,6 +504,8 @@ Public Class MainForm2
 
             MessageBox.Show("An error has occured and processing has been halted.  One or more file have not been sent." & vbCrLf & "Please see the log file for more details.", "Processing Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            ' A failed read of the rows leaves the connection open until this.
+            If dbConnection IsNot Nothing Then dbConnection.Close()
             d2 = DateTime.Now
 
             ' The count is cleared so a later run starts from zero.
@@ -526,8 +538,11 @@ Public Class MainForm2
         Dim fileName As String
         Dim tempComponents() As String
         Dim pk(1) As DataColumn
+        Dim bFileFailed As Boolean
 
         Try
+            ' The list of sent files starts empty, so a run never deletes or moves an earlier run's files.
+            sFiles = Nothing
 
             Directory.CreateDirectory(String.Format("{0}\logs", TextProcessFolderAP.Text))
             sw = New StreamWriter(String.Format("{0}\logs\{1}_{2}.log", TextProcessFolderAP.Text, DateTime.Now.ToString("yyyyMMdd"), DateTime.Now.ToString("HHmmss")))
@@ -643,13 +658,6 @@ Public Class MainForm2
                 tempComponents = fi.Name.Split("_")
 
                 fileName = fi.Name
-                ' This collects every file visited, whether it was sent or not. The Finally block
-                ' deletes exactly this list.
-                If sFiles <> Nothing Then
-                    sFiles &= "," & sFile
-                Else
-                    sFiles = sFile
-                End If
 
                 fi = Nothing
 
@@ -660,6 +668,8 @@ Public Class MainForm2
 
                 ' Every row is scanned rather than found by key, so a file goes to each address
                 ' stored for that vendor. A file with no matching row writes nothing to the log.
+                bStatus = False
+                bFileFailed = False
                 For Each selectEMDataRow In EMTable.Rows
 
                     If selectEMDataRow("EMCNO") = tempComponents(0) Then
@@ -671,13 +681,13 @@ Public Class MainForm2
                         sw.WriteLine(String.Format("Employee:   {0} ({1})", emailName, tempComponents(0)))
                         sw.WriteLine(String.Format("Email:      {0}", emailAddress))
 
-                        ' bStatus is the class field, not a local. Each send overwrites it, and
-                        ' the Finally block reads whatever the last send left there to decide
-                        ' whether to delete or move files.
+                        ' bStatus tells whether this file was sent; bFileFailed keeps a failure
+                        ' to any one of the vendor's addresses.
                         If SendMailAP(emailAddress, sFile) Then
                             bStatus = True
                         Else
                             bStatus = False
+                            bFileFailed = True
                             sw.WriteLine(String.Format("File:       {0}", fileName))
                             sw.WriteLine(String.Format("Vendor:   {0} ({1})", "Vendor NOT found in UAEMAIL", tempComponents(0)))
                             sw.WriteLine(String.Format("Email:      {0}", "Email NOT found in UAEMAIL"))
@@ -691,6 +701,16 @@ Public Class MainForm2
                     End If
 
                 Next
+
+                ' This collects each file sent to every address of its vendor. An unmatched or
+                ' failed file stays for the next run. The Finally block deletes or moves exactly this list.
+                If bStatus And Not bFileFailed Then
+                    If sFiles <> Nothing Then
+                        sFiles &= "," & sFile
+                    Else
+                        sFiles = sFile
+                    End If
+                End If
 
                 iCurrentFile = iCurrentFile + 1
 
@@ -708,11 +728,11 @@ Public Class MainForm2
             MessageBox.Show(ex.ToString)
 
         Finally
-
+            If dbConnection IsNot Nothing Then dbConnection.Close()
 
             ' AP post-processing runs once after the whole loop, not per file. Even when the loop
             ' stops on an error, this block still runs because it sits in Finally.
-            If bStatus = True Then
+            If sFiles <> Nothing Then
                 Try
                     If Not CheckTestRunAP.Checked Then
                         If RadioDeleteFilesAP.Checked Then
@@ -722,10 +742,7 @@ Public Class MainForm2
                             Next
                         End If
                         If RadioSaveAP.Checked Then
-                            ' This moves every file at the top level of the processing folder, not
-                            ' just the ones that were sent.
-                            Dim di As New IO.DirectoryInfo(TextProcessFolderAP.Text)
-                            Dim aryFi As IO.FileInfo() = di.GetFiles()
+                            Dim aryFi As IO.FileInfo() = Array.ConvertAll(sFiles.Split(","), Function(oneFile) New IO.FileInfo(oneFile))
                             Dim fi As IO.FileInfo
                             For Each fi In aryFi
                                 File.Move(fi.FullName, String.Format("{0}\{1}\{2}", TextProcessFolderAP.Text, TextSaveFolderAP.Text, fi.Name))
@@ -833,6 +850,8 @@ Public Class MainForm2
             filler = False
         Finally
             oEmailAttachment.Dispose()
+            ' This also closes the extra attachments' files.
+            oEmailMessage.Attachments.Dispose()
         End Try
 
         Return filler
@@ -889,6 +908,8 @@ Public Class MainForm2
             filler = False
         Finally
             oEmailAttachment.Dispose()
+            ' This also closes the extra attachments' files.
+            oEmailMessage.Attachments.Dispose()
         End Try
 
         Return filler

@@ -52,13 +52,15 @@ Public Class Settings
                 End If
             Catch ex As Exception
                 MsgBox(ex.ToString)
+            Finally
+                If sXMLfile IsNot Nothing Then sXMLfile.Close()
             End Try
         End Using
     End Sub
     Public Sub ImportMySettings()
+        Dim sXMLfile As Xml.XmlTextReader
         Try
             Dim settingsFile As String
-            Dim sXMLfile As Xml.XmlTextReader
             settingsFile = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\settings.xml"
 
             If Not (IO.Directory.Exists(IO.Path.GetDirectoryName(settingsFile))) Then
@@ -189,6 +191,7 @@ Public Class Settings
         Catch ex As Exception
             MsgBox(ex.ToString)
         Finally
+            If sXMLfile IsNot Nothing Then sXMLfile.Close()
         End Try
 
     End Sub

@@ -156,7 +156,7 @@ Public Class RunTests
     End Sub
 
     <Fact>
-    Public Sub ApMailsEachAddressOfTheVendorAndCountsEachFileOnce()
+    Public Sub ApMailsEachAddressOfTheVendorAndCountsEachFileOnceThenDeletesOrMovesOnlyTheSentFiles()
         Go(Form.TabPage2, "XX_invoice.txt", "V1_invoice.txt", "V2_invoice.txt")
         Assert.Equal({"one-too@test.example: V1_invoice.txt | office@test.example | Your statement",
                       "one@test.example: V1_invoice.txt | office@test.example | Your statement",
@@ -165,6 +165,30 @@ Public Class RunTests
         For Each counted In {"File 1 of 3", "File 2 of 3", "File 3 of 3"}
             Assert.Single(Text.RegularExpressions.Regex.Matches(written, counted))
         Next
+        Assert.Equal({"XX_invoice.txt"}, Files())
+
+        Form.RadioSaveAP.Checked = True
+        Form.TextSaveFolderAP.Text = "sent"
+        Go(Form.TabPage2, "V2_second.txt")
+        Assert.Equal({"V2_second.txt"}, Files("sent"))
+        Assert.Equal({"XX_invoice.txt"}, Files())
+    End Sub
+
+    <Fact>
+    Public Sub GoPressedAgainWhileARunIsGoingStartsNoSecondRun()
+        Dim again As New Timer With {.Interval = 1}
+        AddHandler again.Tick, Sub()
+                                   If Form.LabelStatus.Text.StartsWith("Processing file") Then
+                                       again.Stop()
+                                       Form.ButtonGoPR.PerformClick()
+                                   End If
+                               End Sub
+        again.Start()
+        Assert.Equal({"File processing completed sucessfully." & vbCrLf & "Please see the log file for more details."},
+                     Go(Form.TabPage1, "100_stub.txt", "200_stub.txt"))
+        again.Dispose()
+        Assert.Equal(2, Mails().Length)
+        Assert.Empty(Files())
     End Sub
 
     <Fact>
