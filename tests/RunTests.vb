@@ -176,17 +176,19 @@ Public Class RunTests
 
     <Fact>
     Public Sub GoPressedAgainWhileARunIsGoingStartsNoSecondRun()
-        Dim again As New Timer With {.Interval = 1}
+        Dim again As New Timer With {.Interval = 1}, pressed = False
         AddHandler again.Tick, Sub()
                                    If Form.LabelStatus.Text.StartsWith("Processing file") Then
                                        again.Stop()
                                        Form.ButtonGoPR.PerformClick()
+                                       pressed = True
                                    End If
                                End Sub
         again.Start()
         Assert.Equal({"File processing completed sucessfully." & vbCrLf & "Please see the log file for more details."},
                      Go(Form.TabPage1, "100_stub.txt", "200_stub.txt"))
         again.Dispose()
+        Assert.True(pressed)
         Assert.Equal(2, Mails().Length)
         Assert.Empty(Files())
     End Sub
