@@ -504,7 +504,7 @@ Public Class MainForm2
 
             MessageBox.Show("An error has occured and processing has been halted.  One or more file have not been sent." & vbCrLf & "Please see the log file for more details.", "Processing Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            ' A failed read of the rows leaves the connection open until this.
+            ' This also closes the connection when reading the rows failed, e.g. on a repeated EMCNO.
             If dbConnection IsNot Nothing Then dbConnection.Close()
             d2 = DateTime.Now
 
