@@ -10,7 +10,7 @@ Public Class MainForm2
     ''' </summary>
     Dim sw As StreamWriter
 
-    Dim d1, d2 As DateTime
+    Dim dStart, dEnd As DateTime
     Dim iCount As Integer
     Dim bStatus As Boolean
     Dim sFiles As String
@@ -68,7 +68,7 @@ Public Class MainForm2
         End If
     End Sub
 
-    Private Sub ButtonGo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGoPR.Click
+    Private Sub ButtonGoPR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGoPR.Click
         If ParmTest("PR") Then
             ' Both tabs' settings are saved before the run starts, so the values entered persist
             ' even if processing fails.
@@ -98,7 +98,7 @@ Public Class MainForm2
         appSettings.ExportMySettings()
     End Sub
 
-    Private Sub FormMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainForm2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The title shows Major, Minor and Revision, and leaves out Build.
         Text = String.Format("AldeRia Mailer          Version: {0}.{1}.{2}", My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Revision)
         appSettings.ImportMySettings()
@@ -300,7 +300,7 @@ Public Class MainForm2
     Private Sub ProcessPayrollFiles()
 
         Dim iCurrentFile As Integer
-        Dim sFormattedFile As String
+        Dim sFormattedFolder As String
 
         Dim EMTable As New DataTable()
 
@@ -338,26 +338,26 @@ Public Class MainForm2
                 End If
             End If
 
-            d1 = DateTime.Now
+            dStart = DateTime.Now
 
             iCount = 0
             iCurrentFile = 1
 
             ' Create log & attched file folder as necessary
 
-            sFormattedFile = String.Format("{0}/logs", TextProcessFolder.Text)
+            sFormattedFolder = String.Format("{0}/logs", TextProcessFolder.Text)
 
-            If Not Directory.Exists(sFormattedFile) Then
-                Directory.CreateDirectory(sFormattedFile)
+            If Not Directory.Exists(sFormattedFolder) Then
+                Directory.CreateDirectory(sFormattedFolder)
             End If
 
             If RadioSave.Checked Then
                 ' The archive folder sits inside the processing folder. Because it is a subfolder,
                 ' moved files are not picked up again by later runs.
-                sFormattedFile = String.Format("{0}/{1}", TextProcessFolder.Text, TextSaveFolder.Text)
+                sFormattedFolder = String.Format("{0}/{1}", TextProcessFolder.Text, TextSaveFolder.Text)
 
-                If Not Directory.Exists(sFormattedFile) Then
-                    Directory.CreateDirectory(sFormattedFile)
+                If Not Directory.Exists(sFormattedFolder) Then
+                    Directory.CreateDirectory(sFormattedFolder)
                 End If
             End If
 
@@ -374,7 +374,7 @@ Public Class MainForm2
             'Write to Log Header - using try/finally to catch all
             sw.WriteLine(String.Format("AldeRia Mailer"))
             sw.WriteLine(String.Format(""))
-            sw.WriteLine(String.Format("Processing Began: {0}", d1.ToString("MM/dd/yyyy HH:mm:ss")))
+            sw.WriteLine(String.Format("Processing Began: {0}", dStart.ToString("MM/dd/yyyy HH:mm:ss")))
             sw.WriteLine(String.Format("Processing {0} files...", iCount))
             sw.WriteLine(String.Format("", ""))
             sw.WriteLine(String.Format("", ""))
@@ -506,14 +506,14 @@ Public Class MainForm2
         Finally
             ' This also closes the connection when reading the rows failed, e.g. on a repeated EMCNO.
             If dbConnection IsNot Nothing Then dbConnection.Close()
-            d2 = DateTime.Now
+            dEnd = DateTime.Now
 
             ' The count is cleared so a later run starts from zero.
             iCount = 0
 
             ' DateDiff counts whole seconds between the start and end of the run. For example,
             ' 09:00:05 to 09:01:10 gives 65.
-            sw.WriteLine(String.Format("Processing Ended: {0} ({1} Seconds)", d2.ToString("MM/dd/yyyy HH:mm:ss"), DateDiff(DateInterval.Second, d1, d2)))
+            sw.WriteLine(String.Format("Processing Ended: {0} ({1} Seconds)", dEnd.ToString("MM/dd/yyyy HH:mm:ss"), DateDiff(DateInterval.Second, dStart, dEnd)))
 
             sw.Close()
 
@@ -523,7 +523,7 @@ Public Class MainForm2
 
     Private Sub ProcessAPFiles()
         Dim iCurrentFile As Integer
-        Dim sFormattedFile As String
+        Dim sFormattedFolder As String
 
         Dim EMTable As New DataTable()
 
@@ -559,24 +559,24 @@ Public Class MainForm2
                 End If
             End If
 
-            d1 = DateTime.Now
+            dStart = DateTime.Now
 
             iCount = 0
             iCurrentFile = 1
 
             ' Create log & attched file folder as necessary
 
-            sFormattedFile = String.Format("{0}/logs", TextProcessFolderAP.Text)
+            sFormattedFolder = String.Format("{0}/logs", TextProcessFolderAP.Text)
 
-            If Not Directory.Exists(sFormattedFile) Then
-                Directory.CreateDirectory(sFormattedFile)
+            If Not Directory.Exists(sFormattedFolder) Then
+                Directory.CreateDirectory(sFormattedFolder)
             End If
 
             If RadioSaveAP.Checked Then
-                sFormattedFile = String.Format("{0}/{1}", TextProcessFolderAP.Text, TextSaveFolderAP.Text)
+                sFormattedFolder = String.Format("{0}/{1}", TextProcessFolderAP.Text, TextSaveFolderAP.Text)
 
-                If Not Directory.Exists(sFormattedFile) Then
-                    Directory.CreateDirectory(sFormattedFile)
+                If Not Directory.Exists(sFormattedFolder) Then
+                    Directory.CreateDirectory(sFormattedFolder)
                 End If
             End If
 
@@ -592,7 +592,7 @@ Public Class MainForm2
             'Write to Log Header - using try/finally to catch all
             sw.WriteLine(String.Format("AldeRia Mailer"))
             sw.WriteLine(String.Format(""))
-            sw.WriteLine(String.Format("Processing Began: {0}", d1.ToString("MM/dd/yyyy HH:mm:ss")))
+            sw.WriteLine(String.Format("Processing Began: {0}", dStart.ToString("MM/dd/yyyy HH:mm:ss")))
             sw.WriteLine(String.Format("Processing {0} files...", iCount))
             sw.WriteLine(String.Format("", ""))
             sw.WriteLine(String.Format("", ""))
@@ -755,11 +755,11 @@ Public Class MainForm2
                     MessageBox.Show(ex.ToString)
                 End Try
             End If
-            d2 = DateTime.Now
+            dEnd = DateTime.Now
 
             iCount = 0
 
-            sw.WriteLine(String.Format("Processing Ended: {0} ({1} Seconds)", d2.ToString("MM/dd/yyyy HH:mm:ss"), DateDiff(DateInterval.Second, d1, d2)))
+            sw.WriteLine(String.Format("Processing Ended: {0} ({1} Seconds)", dEnd.ToString("MM/dd/yyyy HH:mm:ss"), DateDiff(DateInterval.Second, dStart, dEnd)))
 
             sw.Close()
         End Try
@@ -792,7 +792,7 @@ Public Class MainForm2
 
     Private Function SendMail(ByVal email As String, ByVal attach As String) As Boolean
 
-        Dim filler As Boolean = False
+        Dim bSent As Boolean = False
 
         ' Create a new email message
 
@@ -814,10 +814,10 @@ Public Class MainForm2
 
         Try
             ' Set the email message properties
-            For Each drr1 As DataRow In Attachments.Rows
+            For Each attachmentRow As DataRow In Attachments.Rows
                 ' DataRow lookup by column name ignores case when there is no exact match, so this
                 ' reads the designer's Filename column.
-                Dim othermailattachment As New Attachment(CStr(drr1("fileName")))
+                Dim othermailattachment As New Attachment(CStr(attachmentRow("fileName")))
                 oEmailMessage.Attachments.Add(othermailattachment)
             Next
 
@@ -840,27 +840,27 @@ Public Class MainForm2
 
             sw.WriteLine(String.Format("Status:     {0}", "SUCCESS"))
 
-            filler = True
+            bSent = True
 
         Catch ex As Exception
             sw.WriteLine(String.Format("Status:     {0}", "FAILURE"))
             sw.WriteLine(String.Format("Reason:     {0}", ex.Message.Trim))
             sw.WriteLine("The full error message is as follows...")
             sw.WriteLine(ex.ToString)
-            filler = False
+            bSent = False
         Finally
             oEmailAttachment.Dispose()
             ' This also closes the extra attachments' files.
             oEmailMessage.Attachments.Dispose()
         End Try
 
-        Return filler
+        Return bSent
 
     End Function
 
     Private Function SendMailAP(ByVal email As String, ByVal attach As String) As Boolean
 
-        Dim filler As Boolean = False
+        Dim bSent As Boolean = False
 
         ' Create a new email message
 
@@ -882,8 +882,8 @@ Public Class MainForm2
             oEmailMessage.Attachments.Add(oEmailAttachment)
 
 
-            For Each drr1 As DataRow In Attachments.Rows
-                Dim othermailattachment As New Attachment(CStr(drr1("fileName")))
+            For Each attachmentRow As DataRow In Attachments.Rows
+                Dim othermailattachment As New Attachment(CStr(attachmentRow("fileName")))
                 oEmailMessage.Attachments.Add(othermailattachment)
             Next
 
@@ -897,7 +897,7 @@ Public Class MainForm2
 
             sw.WriteLine(String.Format("Status:     {0}", "SUCCESS"))
 
-            filler = True
+            bSent = True
 
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
@@ -905,14 +905,14 @@ Public Class MainForm2
             sw.WriteLine(String.Format("Reason:     {0}", ex.Message.Trim))
             sw.WriteLine("The full error message is as follows...")
             sw.WriteLine(ex.ToString)
-            filler = False
+            bSent = False
         Finally
             oEmailAttachment.Dispose()
             ' This also closes the extra attachments' files.
             oEmailMessage.Attachments.Dispose()
         End Try
 
-        Return filler
+        Return bSent
 
     End Function
 
