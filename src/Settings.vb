@@ -3,59 +3,57 @@ Public Class Settings
         Dim settingsFile As String
         Dim sXMLfile As Xml.XmlTextWriter
 
-        Using sfile As New SaveFileDialog
-            Try
-                settingsFile = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\settings.xml"
+        Try
+            settingsFile = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData + "\settings.xml"
 
 
-                If Not (IO.Directory.Exists(IO.Path.GetDirectoryName(settingsFile))) Then
-                    IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(settingsFile))
-                End If
+            If Not (IO.Directory.Exists(IO.Path.GetDirectoryName(settingsFile))) Then
+                IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(settingsFile))
+            End If
 
-                If (IO.File.Exists(settingsFile)) Then
-                    IO.File.Delete(settingsFile)
-                End If
+            If (IO.File.Exists(settingsFile)) Then
+                IO.File.Delete(settingsFile)
+            End If
 
-                If (settingsFile <> Nothing) Then
-                    sXMLfile = New Xml.XmlTextWriter(settingsFile, Nothing)
-                    With sXMLfile
-                        .WriteStartDocument()
+            If (settingsFile <> Nothing) Then
+                sXMLfile = New Xml.XmlTextWriter(settingsFile, Nothing)
+                With sXMLfile
+                    .WriteStartDocument()
 
-                        .WriteComment("AldeRia Mailer Settings Export")
-                        .WriteComment(DateTime.Now)
+                    .WriteComment("AldeRia Mailer Settings Export")
+                    .WriteComment(DateTime.Now)
 
-                        .WriteStartElement("Settings")
+                    .WriteStartElement("Settings")
 
-                        For Each setting As Configuration.SettingsProperty In My.Settings.Properties
-                            If setting.Name <> "dataConnectionString" Then 'don't save any connection strings
-                                .WriteStartElement(setting.Name)
-                                If (setting.Name.Contains("Password")) Then
-                                    .WriteAttributeString("Type", setting.PropertyType.ToString)
-                                    Dim pw As String = CStr(My.Settings(setting.Name))
-                                    Dim b() As Byte
-                                    b = System.Text.Encoding.UTF8.GetBytes(pw)
-                                    pw = Convert.ToBase64String(b)
-                                    .WriteAttributeString("Value", pw)
-                                Else
-                                    .WriteAttributeString("Type", setting.PropertyType.ToString)
-                                    .WriteAttributeString("Value", CStr(My.Settings(setting.Name)))
-                                End If
-                                .WriteEndElement()
+                    For Each setting As Configuration.SettingsProperty In My.Settings.Properties
+                        If setting.Name <> "dataConnectionString" Then 'don't save any connection strings
+                            .WriteStartElement(setting.Name)
+                            If (setting.Name.Contains("Password")) Then
+                                .WriteAttributeString("Type", setting.PropertyType.ToString)
+                                Dim pw As String = CStr(My.Settings(setting.Name))
+                                Dim b() As Byte
+                                b = System.Text.Encoding.UTF8.GetBytes(pw)
+                                pw = Convert.ToBase64String(b)
+                                .WriteAttributeString("Value", pw)
+                            Else
+                                .WriteAttributeString("Type", setting.PropertyType.ToString)
+                                .WriteAttributeString("Value", CStr(My.Settings(setting.Name)))
                             End If
-                        Next
-                        .WriteEndElement()
+                            .WriteEndElement()
+                        End If
+                    Next
+                    .WriteEndElement()
 
-                        .WriteEndDocument()
+                    .WriteEndDocument()
 
-                        .Close()
-                    End With
-                End If
-            Catch ex As Exception
-                MsgBox(ex.ToString)
-            Finally
-                If sXMLfile IsNot Nothing Then sXMLfile.Close()
-            End Try
-        End Using
+                    .Close()
+                End With
+            End If
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        Finally
+            If sXMLfile IsNot Nothing Then sXMLfile.Close()
+        End Try
     End Sub
     Public Sub ImportMySettings()
         Dim sXMLfile As Xml.XmlTextReader
@@ -149,11 +147,6 @@ Public Class Settings
                                                 Else
                                                     settingValue = CBool(settingValue)
                                                 End If
-
-                                                Try
-                                                    settingValue = settingValue
-                                                Catch ex As Exception
-                                                End Try
 
                                             Case "System.Boolean"
                                                 Try
